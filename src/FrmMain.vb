@@ -645,6 +645,8 @@ Public Class FrmMain
         ShowLoginForm()
         ' 2.初始化窗体的各个元素
         InitializingForm()
+        ' 3.启动监控状态线程
+        StartStatusMonitorThread()
 
     End Sub
 
@@ -690,7 +692,7 @@ Public Class FrmMain
     End Sub
 
     Private Sub MsiAbout_Click(sender As Object, e As EventArgs) Handles MsiAbout.Click
-
+        MsgBox(My.Application.Info.ProductName & " " & My.Application.Info.Version.ToString())
     End Sub
 
     ''' <summary>
