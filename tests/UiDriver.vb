@@ -17,9 +17,13 @@ Friend Module UiDriver
     ''' Runs act once on the first visible open form of type T, as soon as it shows.
     ''' </summary>
     Sub OnForm(Of T As Form)(act As Action(Of T))
+        OnForm(Of T)(Function(x) True, act)
+    End Sub
+
+    Private Sub OnForm(Of T As Form)(isIt As Func(Of T, Boolean), act As Action(Of T))
         Dim tmr As New Timer With {.Interval = 50}
         AddHandler tmr.Tick, Sub()
-                                 Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+                                 Dim f = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso isIt(x))
                                  If f Is Nothing Then Exit Sub
                                  tmr.Dispose()
                                  act(f)
@@ -33,16 +37,11 @@ Friend Module UiDriver
     ''' </summary>
     Function OnMessageBox() As List(Of String)
         Dim texts As New List(Of String)
-        Dim tmr As New Timer With {.Interval = 50}
-        AddHandler tmr.Tick, Sub()
-                                 Dim f = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Visible AndAlso x.GetType().Name = "MessageBoxForm")
-                                 If f Is Nothing Then Exit Sub
-                                 tmr.Dispose()
-                                 texts.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
-                                 f.Close()
-                             End Sub
-        _timers.Add(tmr)
-        tmr.Start()
+        OnForm(Of Form)(Function(x) x.GetType().Name = "MessageBoxForm",
+                        Sub(f)
+                            texts.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                            f.Close()
+                        End Sub)
         Return texts
     End Function
 
