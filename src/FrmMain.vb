@@ -29,7 +29,7 @@ Public Class FrmMain
     Private _stationEditStatus As StationEditStatusEnum = StationEditStatusEnum.None
 #End Region
 
-#Region "1.monitor state thread"
+#Region "1.status bar"
 
     ''' <summary>
     ''' 0.网络状态
@@ -540,7 +540,7 @@ Public Class FrmMain
 
 #End Region
 
-#Region "3.monitor state thread"
+#Region "3.directories and settings"
 
     ''' <summary>
     ''' Delegates the directory checks to UtsPath; Load runs this before reading settings or signing
