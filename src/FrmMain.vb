@@ -659,11 +659,11 @@ Public Class FrmMain
     ''' Menu and toolbar handlers only change SelectedIndex and rely on TabControlEnum order
     ''' matching the order pages were added.
     ''' </summary>
-    Private Sub MsiTest_Click(sender As Object, e As EventArgs) Handles MsiStationTest.Click
+    Private Sub MsiStationTest_Click(sender As Object, e As EventArgs) Handles MsiStationTest.Click
         Me.TabMain.SelectedIndex = TabControlEnum.TpStationTest
     End Sub
 
-    Private Sub TsmStation_Click(sender As Object, e As EventArgs) Handles MsiStationDesign.Click
+    Private Sub MsiStationDesign_Click(sender As Object, e As EventArgs) Handles MsiStationDesign.Click
         Me.TabMain.SelectedIndex = TabControlEnum.TpStationDesign
     End Sub
 
