@@ -557,10 +557,8 @@ Public Class FrmMain
         ' 1.加载主窗体设置信息
         My.Settings.Reload()
 
-        If True Then
-            WinSettings.LastProjectName = My.Settings.LastProjectName
-            WinSettings.LastStationName = My.Settings.LastStationName
-        End If
+        WinSettings.LastProjectName = My.Settings.LastProjectName
+        WinSettings.LastStationName = My.Settings.LastStationName
 
     End Sub
 
